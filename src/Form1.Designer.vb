@@ -49,6 +49,8 @@ Partial Class Form1
         Me.Button1 = New System.Windows.Forms.Button
         Me.Button5 = New System.Windows.Forms.Button
         Me.Button36 = New System.Windows.Forms.Button
+        Me.Button29 = New System.Windows.Forms.Button
+        Me.Button30 = New System.Windows.Forms.Button
         Me.cb8 = New System.Windows.Forms.ComboBox
         Me.Label9 = New System.Windows.Forms.Label
         Me.cb2 = New System.Windows.Forms.ComboBox
@@ -168,8 +170,8 @@ Partial Class Form1
         '
         'TabPage2
         '
-        Me.TabPage2.Controls.Add(Me.Label14)
         Me.TabPage2.Controls.Add(Me.wb2)
+        Me.TabPage2.Controls.Add(Me.Label14)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
@@ -335,6 +337,8 @@ Partial Class Form1
         Me.FlowLayoutPanel2.Controls.Add(Me.Button1)
         Me.FlowLayoutPanel2.Controls.Add(Me.Button5)
         Me.FlowLayoutPanel2.Controls.Add(Me.Button36)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Button29)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Button30)
         Me.FlowLayoutPanel2.Location = New System.Drawing.Point(6, 91)
         Me.FlowLayoutPanel2.Name = "FlowLayoutPanel2"
         Me.FlowLayoutPanel2.Size = New System.Drawing.Size(326, 603)
@@ -404,6 +408,28 @@ Partial Class Form1
         Me.Button36.TabIndex = 83
         Me.Button36.Text = "复制详情图"
         Me.Button36.UseVisualStyleBackColor = True
+        '
+        'Button29
+        '
+        Me.Button29.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button29.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Button29.Location = New System.Drawing.Point(3, 225)
+        Me.Button29.Name = "Button29"
+        Me.Button29.Size = New System.Drawing.Size(316, 31)
+        Me.Button29.TabIndex = 95
+        Me.Button29.Text = "分期乐商品提取"
+        Me.Button29.UseVisualStyleBackColor = True
+        '
+        'Button30
+        '
+        Me.Button30.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button30.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.Button30.Location = New System.Drawing.Point(3, 262)
+        Me.Button30.Name = "Button30"
+        Me.Button30.Size = New System.Drawing.Size(316, 31)
+        Me.Button30.TabIndex = 96
+        Me.Button30.Text = "采集产品列表"
+        Me.Button30.UseVisualStyleBackColor = True
         '
         'cb8
         '
@@ -817,6 +843,8 @@ Partial Class Form1
     Friend WithEvents Button5 As System.Windows.Forms.Button
     Friend WithEvents Button36 As System.Windows.Forms.Button
     Friend WithEvents Button37 As System.Windows.Forms.Button
+    Friend WithEvents Button29 As System.Windows.Forms.Button
+    Friend WithEvents Button30 As System.Windows.Forms.Button
     Friend WithEvents cb8 As System.Windows.Forms.ComboBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents cb2 As System.Windows.Forms.ComboBox

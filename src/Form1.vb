@@ -236,7 +236,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
         fenqilesptq()
     End Sub
     Private Sub fenqilesptq()
@@ -252,7 +252,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
         cpcount = 0L
 
         ' Exits only when a 下一页 link has href "javascript:;"; that page is collected once more

@@ -157,9 +157,8 @@ Public Class ShopPageScraper
             End If
             Dim price As String = kuostr.Substring(pyz, kuostr.Length - pyz)
             pyz = price.IndexOf(",")
-            ' The offset is always 14, the length of "discountPrice:", whichever of the two keys
-            ' was found.
-            price = price.Substring(14, pyz - 14)
+            ' The value starts after the colon of whichever of the two keys was found.
+            price = price.Substring(price.IndexOf(":") + 1, pyz - price.IndexOf(":") - 1)
 
             ' An empty price falls back to the tiered price text from strname.
             If price = "" Then
@@ -481,9 +480,9 @@ Public Class ShopPageScraper
                 Continue For
             End If
 
-            ' The cut ends 4 characters after the extension's dot. Example: "src=a.jpg>" gives
-            ' "a.jpg".
-            xptstr = xptstr.Substring(tujihan + 4, hdfs - tujihan)
+            ' The cut keeps the whole extension. Example: "src=a.jpg>" gives "a.jpg", "src=a.jpeg>"
+            ' gives "a.jpeg".
+            xptstr = xptstr.Substring(tujihan + 4, hdfs - tujihan + If(xptstr.IndexOf(".jpeg") = hdfs, 1, 0))
             ' When the cut text does not begin with "http", the text after a further "src=" up to
             ' ">" is used.
             If xptstr.IndexOf("http") <> 0 Then
