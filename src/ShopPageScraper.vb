@@ -567,6 +567,8 @@ Public Class ShopPageScraper
         Else
             str = System.Text.Encoding.GetEncoding(charSet).GetString(data)
         End If
+        ' Closing the response frees its connection for the next request to the same host.
+        res.Close()
         If str = "" Then str = "<title>no thing found</title>"
         Return str
     End Function

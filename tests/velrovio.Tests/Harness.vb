@@ -15,7 +15,7 @@ Public Class Harness
     Public Shared ReadOnly Data As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data")
     Public Shared ReadOnly Requested As New Concurrent.ConcurrentQueue(Of String)
     Public Shared Form As velrovio.Form1
-    Private Shared ReadOnly Port As Integer = FreePort()
+    Private Shared Port As Integer
 
     Shared Sub New()
         IO.Directory.CreateDirectory(Root & "\txtini")
@@ -26,9 +26,9 @@ Public Class Harness
                                                           IO.Directory.Delete(Root & "\txtini", True)
                                                           If IO.Directory.Exists(Root & "\image") Then IO.Directory.Delete(Root & "\image", True)
                                                       End Sub
-        Dim listener As New HttpListener
-        listener.Prefixes.Add("http://127.0.0.1:" & Port & "/")
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
         listener.Start()
+        Port = CType(listener.LocalEndpoint, IPEndPoint).Port
         Dim server As New Threading.Thread(Sub() Serve(listener)) With {.IsBackground = True}
         server.Start()
         WebRequest.RegisterPrefix("http://", New Harness)
@@ -47,33 +47,38 @@ Public Class Harness
         Form = made
     End Sub
 
-    Private Shared Function FreePort() As Integer
-        Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-    End Function
-
     ''' <summary>Sends http and https addresses to the loopback server, as http.</summary>
     Public Function Create(ByVal uri As Uri) As WebRequest Implements IWebRequestCreate.Create
         Return WebRequest.CreateDefault(New Uri("http://127.0.0.1:" & Port & "/" & uri.Host & uri.PathAndQuery))
     End Function
 
-    Private Shared Sub Serve(ByVal listener As HttpListener)
+    Private Shared Sub Serve(ByVal listener As Sockets.TcpListener)
         Do
-            Dim c = listener.GetContext()
-            Dim path = Uri.UnescapeDataString(c.Request.Url.AbsolutePath.Substring(1))
-            Requested.Enqueue(c.Request.Url.PathAndQuery.Substring(1))
-            Dim body As Byte() = Nothing
-            If IO.File.Exists(IO.Path.Combine(Data, path)) Then
-                body = IO.File.ReadAllBytes(IO.Path.Combine(Data, path))
-            ElseIf Text.RegularExpressions.Regex.IsMatch(path, "\.(jpg|jpeg|gif)$") Then
-                body = Text.Encoding.UTF8.GetBytes(path)
-            Else
-                c.Response.StatusCode = 404
-            End If
-            If body IsNot Nothing Then c.Response.OutputStream.Write(body, 0, body.Length)
-            c.Response.Close()
+            Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                Try
+                stream.ReadTimeout = 5000
+                Dim reader As New IO.StreamReader(stream, Text.Encoding.ASCII)
+                Dim asked = reader.ReadLine().Split(" "c)(1).Substring(1)
+                Do While reader.ReadLine() <> ""
+                Loop
+                Requested.Enqueue(asked)
+                Dim path = Uri.UnescapeDataString(asked.Split("?"c)(0))
+                Dim status = "200 OK"
+                Dim body As Byte() = {}
+                If IO.File.Exists(IO.Path.Combine(Data, path)) Then
+                    body = IO.File.ReadAllBytes(IO.Path.Combine(Data, path))
+                ElseIf Text.RegularExpressions.Regex.IsMatch(path, "\.(jpg|jpeg|gif)$") Then
+                    body = Text.Encoding.UTF8.GetBytes(path)
+                Else
+                    status = "404 Not Found"
+                End If
+                Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.0 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                stream.Write(head, 0, head.Length)
+                stream.Write(body, 0, body.Length)
+                Catch ex As Exception
+                    Console.WriteLine("SERVER " & ex.ToString)
+                End Try
+            End Using
         Loop
     End Sub
 
