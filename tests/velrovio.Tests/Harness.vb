@@ -3,6 +3,21 @@ Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+<CollectionDefinition("Form1")>
+Public Class Form1Collection
+    Implements ICollectionFixture(Of Cleanup)
+End Class
+
+''' <summary>Removes what the tests left beside Application.StartupPath once they have all run.</summary>
+Public Class Cleanup
+    Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each folder In {"\txtini", "\image"}
+            If IO.Directory.Exists(Application.StartupPath & folder) Then IO.Directory.Delete(Application.StartupPath & folder, True)
+        Next
+    End Sub
+End Class
+
 ''' <summary>
 ''' One Form1 on its own UI thread, started as the program starts it, with the shipped txtini files
 ''' beside Application.StartupPath; and a loopback server that answers every http and https
@@ -22,10 +37,6 @@ Public Class Harness
         For Each f In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "txtini"))
             IO.File.Copy(f, Root & "\txtini\" & IO.Path.GetFileName(f), True)
         Next
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
-                                                          IO.Directory.Delete(Root & "\txtini", True)
-                                                          If IO.Directory.Exists(Root & "\image") Then IO.Directory.Delete(Root & "\image", True)
-                                                      End Sub
         Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Port = CType(listener.LocalEndpoint, IPEndPoint).Port

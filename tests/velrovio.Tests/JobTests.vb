@@ -1,6 +1,7 @@
 ''' <summary>
 ''' One test for each job of JOBS.md, through Form1 as the program starts it.
 ''' </summary>
+<Collection("Form1")>
 Public Class JobTests
 
     Private Shared Function Shipped(ByVal name As String) As String()
@@ -205,14 +206,14 @@ Public Class JobTests
     End Sub
 
     ''' <summary>Each file of the image folder with what it holds: the address it came from.</summary>
-    Private Shared Function Saved(ByVal folder As String) As String()
+    Friend Shared Function Saved(ByVal folder As String) As String()
         Dim dir = Harness.Root & "\image\" & folder
         If Not IO.Directory.Exists(dir) Then Return {}
         Return IO.Directory.GetFiles(dir).OrderBy(Function(p) p).Select(Function(p) IO.Path.GetFileName(p) & "=" & IO.File.ReadAllText(p)).ToArray()
     End Function
 
     ''' <summary>Loads the page in wb2, leaves a stale image, clicks 下载图片 and gives its messages.</summary>
-    Private Shared Function Download(ByVal page As String) As String
+    Friend Shared Function Download(ByVal page As String) As String
         Harness.Load(Harness.Form.wb2, page)
         IO.Directory.CreateDirectory(Harness.Root & "\image\主图")
         IO.File.WriteAllText(Harness.Root & "\image\主图\old.jpg", "old")
