@@ -156,11 +156,11 @@ Public Class Form1
             str = str.Substring(nn + 1, str.Length - nn - 1)
             dr.Navigate(str)
         Catch ex As Exception
-            Me.Tab.SelectedIndex = 1
             Dim str As String = Me.CB.Text
             Dim nn As Integer = str.IndexOf(",")
             str = str.Substring(nn + 1, str.Length - nn - 1)
             Me.wb2.Navigate(str)
+            Me.Tab.SelectedIndex = 1
         End Try
 
     End Sub
