@@ -223,28 +223,18 @@ Public Class JobTests
         Return said
     End Function
 
-    <Fact>
-    Public Sub Job12a_DownloadTmallImages()
-        Assert.Equal("下载提示:下载成功", Download("https://detail.tmall.com/item.htm"))
-        Assert.Equal({"主图1.jpg=img.tmall.test/m1.jpg", "主图2.jpg=img.tmall.test/m2.jpg"}, Saved("主图"))
-        Assert.Equal({"1.jpg=img.tmall.test/o1.jpg", "蓝色2.jpg=img.tmall.test/o2.jpg"}, Saved("属性图"))
-        Assert.Equal({"详情图1.jpg=img.tmall.test/d1.jpg", "详情图2.gif=img.tmall.test/d2.jpeg"}, Saved("详情图"))
-    End Sub
-
-    <Fact>
-    Public Sub Job12b_Download1688Images()
-        Assert.Equal("下载提示:下载成功", Download("http://detail.1688.com/offer/1.html"))
-        Assert.Equal({"主图1.jpg=img.1688.test/m1.jpg"}, Saved("主图"))
-        Assert.Equal({"红色1.jpg=img.1688.test/c1.jpg", "蓝色2.jpg=img.1688.test/c2.jpg"}, Saved("属性图"))
-        Assert.Equal({"详情图1.jpg=img.1688.test/d1.jpg", "详情图2.gif=img.1688.test/d2.gif"}, Saved("详情图"))
-    End Sub
-
-    <Fact>
-    Public Sub Job12c_DownloadJdImages()
-        Assert.Equal("下载提示:下载成功", Download("http://item.jd.com/1.html"))
-        Assert.Equal({"主图1.jpg=img.jd.test/n5/s800x800_jfs/m1.jpg", "主图2.jpg=img.jd.test/n5/s800x800_jfs/m2.jpg"}, Saved("主图"))
-        Assert.Equal({"红色.jpg=img.jd.test/s800x800_jfs/c1.jpg", "蓝色.gif=img.jd.test/s800x800_jfs/c2.gif"}, Saved("属性图"))
-        Assert.Equal({"详情图1.jpg=img.jd.test/d1.jpg", "详情图2.gif=img.jd.test/d2.gif"}, Saved("详情图"))
+    <Theory>
+    <InlineData("https://detail.tmall.com/item.htm", "主图1.jpg=img.tmall.test/m1.jpg|主图2.jpg=img.tmall.test/m2.jpg",
+                "1.jpg=img.tmall.test/o1.jpg|蓝色2.jpg=img.tmall.test/o2.jpg", "详情图1.jpg=img.tmall.test/d1.jpg|详情图2.gif=img.tmall.test/d2.jpeg")>
+    <InlineData("http://detail.1688.com/offer/1.html", "主图1.jpg=img.1688.test/m1.jpg",
+                "红色1.jpg=img.1688.test/c1.jpg|蓝色2.jpg=img.1688.test/c2.jpg", "详情图1.jpg=img.1688.test/d1.jpg|详情图2.gif=img.1688.test/d2.gif")>
+    <InlineData("http://item.jd.com/1.html", "主图1.jpg=img.jd.test/n5/s800x800_jfs/m1.jpg|主图2.jpg=img.jd.test/n5/s800x800_jfs/m2.jpg",
+                "红色.jpg=img.jd.test/s800x800_jfs/c1.jpg|蓝色.gif=img.jd.test/s800x800_jfs/c2.gif", "详情图1.jpg=img.jd.test/d1.jpg|详情图2.gif=img.jd.test/d2.gif")>
+    Public Sub Job12abc_DownloadAShopsImages(ByVal page As String, ByVal main As String, ByVal options As String, ByVal details As String)
+        Assert.Equal("下载提示:下载成功", Download(page))
+        Assert.Equal(main, String.Join("|", Saved("主图")))
+        Assert.Equal(options, String.Join("|", Saved("属性图")))
+        Assert.Equal(details, String.Join("|", Saved("详情图")))
     End Sub
 
     <Fact>
