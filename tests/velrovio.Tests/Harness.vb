@@ -67,26 +67,28 @@ Public Class Harness
         Do
             Using client = listener.AcceptTcpClient(), stream = client.GetStream()
                 Try
-                stream.ReadTimeout = 5000
-                Dim reader As New IO.StreamReader(stream, Text.Encoding.ASCII)
-                Dim asked = reader.ReadLine().Split(" "c)(1).Substring(1)
-                Do While reader.ReadLine() <> ""
-                Loop
-                Requested.Enqueue(asked)
-                Dim path = Uri.UnescapeDataString(asked.Split("?"c)(0))
-                Dim status = "200 OK"
-                Dim body As Byte() = {}
-                If IO.File.Exists(IO.Path.Combine(Data, path)) Then
-                    body = IO.File.ReadAllBytes(IO.Path.Combine(Data, path))
-                ElseIf Text.RegularExpressions.Regex.IsMatch(path, "\.(jpg|jpeg|gif)$") Then
-                    body = Text.Encoding.UTF8.GetBytes(path)
-                Else
-                    status = "404 Not Found"
-                End If
-                Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.0 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                stream.Write(head, 0, head.Length)
-                stream.Write(body, 0, body.Length)
+                    stream.ReadTimeout = 5000
+                    Dim reader As New IO.StreamReader(stream, Text.Encoding.ASCII)
+                    Dim asked = reader.ReadLine().Split(" "c)(1).Substring(1)
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Requested.Enqueue(asked)
+                    Dim path = Uri.UnescapeDataString(asked.Split("?"c)(0))
+                    Dim file = IO.Path.Combine(Data, path)
+                    Dim status = "200 OK"
+                    Dim body As Byte() = {}
+                    If IO.File.Exists(file) Then
+                        body = IO.File.ReadAllBytes(file)
+                    ElseIf Text.RegularExpressions.Regex.IsMatch(path, "\.(jpg|jpeg|gif)$") Then
+                        body = Text.Encoding.UTF8.GetBytes(path)
+                    Else
+                        status = "404 Not Found"
+                    End If
+                    Dim head = Text.Encoding.ASCII.GetBytes("HTTP/1.0 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                    stream.Write(head, 0, head.Length)
+                    stream.Write(body, 0, body.Length)
                 Catch ex As Exception
+                    ' A broken connection is reported and the server goes on with the next.
                     Console.WriteLine("SERVER " & ex.ToString)
                 End Try
             End Using
