@@ -245,14 +245,17 @@ Public Class JobTests
         Assert.Empty(Saved("详情图"))
     End Sub
 
+    ''' <summary>Loads the page in wb2 and runs one of ShopPageScraper's public calls on it.</summary>
+    Friend Shared Sub Scrape(ByVal page As String, ByVal run As Action(Of velrovio.ShopPageScraper, Gecko.GeckoWebBrowser))
+        Harness.Load(Harness.Form.wb2, page)
+        Harness.Ui(Sub() run(New velrovio.ShopPageScraper, Harness.Form.wb2))
+    End Sub
+
     <Fact>
     Public Sub Job13_ProductParametersGoToCanshu()
         IO.File.Delete(Harness.Root & "\txtini\canshu.txt")
-        Dim scraper As New velrovio.ShopPageScraper
-        Harness.Load(Harness.Form.wb2, "http://detail.1688.com/offer/1.html")
-        Harness.Ui(Sub() scraper.AlibabaCanSu(Harness.Form.wb2))
-        Harness.Load(Harness.Form.wb2, "https://detail.tmall.com/item.htm")
-        Harness.Ui(Sub() scraper.TamllCanSu(Harness.Form.wb2))
+        Scrape("http://detail.1688.com/offer/1.html", Sub(scraper, wb) scraper.AlibabaCanSu(wb))
+        Scrape("https://detail.tmall.com/item.htm", Sub(scraper, wb) scraper.TamllCanSu(wb))
         Assert.Equal("纯棉T恤|材质:棉|产地:广州|标题：夏季T恤短袖|吆喝：包邮特价|尺码：S,M|颜色分类：红色,蓝色|材质：棉|",
                      Harness.ReadText("\txtini\canshu.txt").Replace(vbCrLf, "|"))
     End Sub
@@ -260,11 +263,8 @@ Public Class JobTests
     <Fact>
     Public Sub Job14_StockGoesToKucun()
         IO.File.Delete(Harness.Root & "\txtini\kucun.txt")
-        Dim scraper As New velrovio.ShopPageScraper
-        Harness.Load(Harness.Form.wb2, "http://detail.1688.com/offer/1.html")
-        Harness.Ui(Sub() scraper.AlibabaKuCun(Harness.Form.wb2))
-        Harness.Load(Harness.Form.wb2, "https://detail.tmall.com/item.htm")
-        Harness.Ui(Sub() scraper.SaveTmallStock(Harness.Form.wb2))
+        Scrape("http://detail.1688.com/offer/1.html", Sub(scraper, wb) scraper.AlibabaKuCun(wb))
+        Scrape("https://detail.tmall.com/item.htm", Sub(scraper, wb) scraper.SaveTmallStock(wb))
         Assert.Equal("红色S,库存:10,价格:9.50,销量:3|蓝色M,库存:5,价格:12.00,销量:7|黑色L,库存:2,价格:2-9件:¥10.5" & vbTab & "10-49件:¥9.8" & vbTab & "≥50件:¥9,销量:1|" &
                      "红色XL,库存:5,划线价199.00|蓝色L,库存:7,划线价99.00|", Harness.ReadText("\txtini\kucun.txt").Replace(vbCrLf, "|"))
     End Sub

@@ -14,8 +14,7 @@ Public Class RuleTests
     <Fact>
     Public Sub TmallParametersFromTheSpecificationTable()
         IO.File.Delete(Harness.Root & "\txtini\canshu.txt")
-        Harness.Load(Harness.Form.wb2, "https://detail.tmall.com/spec.htm")
-        Harness.Ui(Sub() Call New velrovio.ShopPageScraper().TamllCanSu(Harness.Form.wb2))
+        JobTests.Scrape("https://detail.tmall.com/spec.htm", Sub(scraper, wb) scraper.TamllCanSu(wb))
         Assert.Equal("标题：长裤|吆喝：新款|尺码：S,M|材质：棉|", Harness.ReadText("\txtini\canshu.txt").Replace(vbCrLf, "|"))
     End Sub
 End Class
