@@ -255,12 +255,14 @@ Public Class Form1
     Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
         cpcount = 0L
 
-        ' Exits only when a 下一页 link has href "javascript:;"; that page is collected once more
-        ' before leaving.
+        ' Exits when the page just collected has no 下一页 link to follow, or when the page it led to
+        ' has one with href "javascript:;"; that page is collected before leaving.
         While True
             Application.DoEvents()
             loadcanpin()
+            imgurl = ""
             clickxiayiye()
+            If imgurl = "" Or imgurl = "javascript:;" Then Exit While
             For Each dr As GeckoHtmlElement In CType(wb2.Document, GeckoDomDocument).GetElementsByTagName("a")
                 If dr.TextContent = "下一页" Then
                     If dr.GetAttribute("href") = "javascript:;" Then
@@ -294,7 +296,7 @@ Public Class Form1
                         jg = ""
                         dr1 = Dr3.GetElementsByTagName("div")(0).GetElementsByTagName("a")(0).GetElementsByTagName("img")(0)
                         imgsrc = dr1.GetAttribute("src")
-                        imgsrc = imgsrc.Replace("//", "https://")
+                        If imgsrc.StartsWith("//") Then imgsrc = "https:" & imgsrc
                         For Each dr4 As GeckoHtmlElement In Dr3.GetElementsByTagName("div") '输出销量
                             zzz = RegExpStr(dr4.TextContent, 10)
                             ' "成交12笔" leaves "12" as the sales count.
@@ -382,6 +384,7 @@ Public Class Form1
         Else
 
             MsgBox("检测到你当前访问页错误，无法下载", , "复制错误提示...")
+            Exit Sub
         End If
         MsgBox("下载成功", , "下载提示")
     End Sub

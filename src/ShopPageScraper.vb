@@ -72,9 +72,10 @@ Public Class ShopPageScraper
         ' piece index.
         For x = 1 To img.Length - 1
             listimg = img(x).IndexOf("src=")
-            listimg1 = img(x).IndexOf("/>")
-            ' Takes the text after "src=" and stops two characters before "/>".
-            img(x) = img(x).Substring(listimg + 4, listimg1 - listimg - 5)
+            listimg1 = img(x).IndexOf(">")
+            ' Takes the text after "src=" up to the tag's ">", with or without a "/" before it; the
+            ' space before "/>" or another attribute ends the address below.
+            img(x) = img(x).Substring(listimg + 4, listimg1 - listimg - 4)
             listimg = img(x).IndexOf(" ")
             If listimg > -1 Then
                 img(x) = img(x).Substring(0, listimg)
@@ -146,8 +147,11 @@ Public Class ShopPageScraper
             chima = kuostr.Substring(0, pyz)
             chima = chima.Replace("&gt;", "")
             pyz = kuostr.IndexOf("canBookCount:")
-            kucun = kuostr.Substring(pyz, kuostr.Length - pyz)
+            ' A missing field gives an empty value, not the previous entry's; the last field of an
+            ' entry has no trailing comma and runs to its end.
+            kucun = If(pyz = -1, "", kuostr.Substring(pyz, kuostr.Length - pyz))
             pyz = kucun.IndexOf(",")
+            If pyz = -1 Then pyz = kucun.Length
             ' 13 is the length of "canBookCount:".
             kucun = kucun.Substring(13, pyz - 13)
             ''取价格
@@ -155,8 +159,9 @@ Public Class ShopPageScraper
             If pyz = -1 Then
                 pyz = kuostr.IndexOf("price:")
             End If
-            Dim price As String = kuostr.Substring(pyz, kuostr.Length - pyz)
+            Dim price As String = If(pyz = -1, "", kuostr.Substring(pyz, kuostr.Length - pyz))
             pyz = price.IndexOf(",")
+            If pyz = -1 Then pyz = price.Length
             ' The value starts after the colon of whichever of the two keys was found.
             price = price.Substring(price.IndexOf(":") + 1, pyz - price.IndexOf(":") - 1)
 
@@ -166,7 +171,7 @@ Public Class ShopPageScraper
             End If
 
             pyz = kuostr.IndexOf("saleCount:")
-            Dim numgeshi As String = kuostr.Substring(pyz, kuostr.Length - pyz)
+            Dim numgeshi As String = If(pyz = -1, "", kuostr.Substring(pyz, kuostr.Length - pyz))
             ' 10 is the length of "saleCount:"; the rest of the entry is kept, and the last field
             ' has no trailing comma, so the whole remainder stays when no comma follows.
             numgeshi = numgeshi.Substring(10, kuostr.Length - pyz - 10)
@@ -316,8 +321,8 @@ Public Class ShopPageScraper
             TpLuJin = textload.RegExpStr(CType(itrm, GeckoElement).GetAttribute("src"), 10)
 
             If TpLuJin.IndexOf("60x60") <> -1 Then
-                ' Every "//" is replaced, not just a leading one.
-                TpLuJin = TpLuJin.Replace("//", "http://")
+                ' Only a leading "//" gets the scheme.
+                If TpLuJin.StartsWith("//") Then TpLuJin = "http:" & TpLuJin
                 TpLuJin = TpLuJin.Replace("_60x60q90.jpg", "")
                 Module1.DownloadFile(TpLuJin, Application.StartupPath + "\image\主图\主图" + CStr(shoucang) + ".jpg")
                 shoucang = shoucang + 1
@@ -376,18 +381,18 @@ Public Class ShopPageScraper
         shuzua = Split(xmap, "},{")
         shuzub = Split(x, "},")
 
-        ' Any exception inside ends the processing of all remaining entries, with no line written
-        ' and nothing reported.
-        Try
-            For y As Integer = 0 To shuzua.Length - 1
+        ' An exception inside skips only the entry it comes from, with no line written for it.
+        For y As Integer = 0 To shuzua.Length - 1
+            Try
                 shuzua(y) = shuzua(y).Replace("""", "")
                 log1 = shuzua(y).IndexOf("names:")
                 gg = shuzua(y).Substring(log1 + 6, shuzua(y).Length - log1 - 6)
                 log1 = gg.IndexOf(",")
                 gg = gg.Substring(0, log1)
                 log1 = gg.IndexOf(" ")
+                If log1 = -1 Then log1 = gg.Length
                 ' Swaps the parts around the first space: for "红色 XL" the part " XL" goes first
-                ' and "红色" is appended. A name without a space makes Substring throw.
+                ' and "红色" is appended. A name without a space stays as it is.
                 gg = textload.RegExpStr(gg.Substring(log1, gg.Length - log1), 1) + gg.Substring(0, log1)
                 log1 = (shuzua(y).IndexOf("skuId:"))
                 id2 = textload.RegExpStr((shuzua(y).Substring(log1 + 6, shuzua(y).Length - log1 - 6)), 8)
@@ -415,10 +420,10 @@ Public Class ShopPageScraper
                 Next
 
 
-            Next
-        Catch ex As Exception
+            Catch ex As Exception
 
-        End Try
+            End Try
+        Next
 
     End Sub
 

@@ -212,22 +212,20 @@ Public Class JobTests
         Return IO.Directory.GetFiles(dir).OrderBy(Function(p) p).Select(Function(p) IO.Path.GetFileName(p) & "=" & IO.File.ReadAllText(p)).ToArray()
     End Function
 
-    ''' <summary>Loads the page in wb2, leaves a stale image, clicks 下载图片 and gives its messages.</summary>
+    ''' <summary>Loads the page in wb2, leaves a stale image, clicks 下载图片 and gives its message.</summary>
     Friend Shared Function Download(ByVal page As String) As String
         Harness.Load(Harness.Form.wb2, page)
         IO.Directory.CreateDirectory(Harness.Root & "\image\主图")
         IO.File.WriteAllText(Harness.Root & "\image\主图\old.jpg", "old")
         Harness.Press(Harness.Form.Button2)
-        Dim said = Harness.Message()
-        If Not said.StartsWith("下载提示") Then said &= "|" & Harness.Message()
-        Return said
+        Return Harness.Message()
     End Function
 
     <Theory>
     <InlineData("https://detail.tmall.com/item.htm", "主图1.jpg=img.tmall.test/m1.jpg|主图2.jpg=img.tmall.test/m2.jpg",
                 "1.jpg=img.tmall.test/o1.jpg|蓝色2.jpg=img.tmall.test/o2.jpg", "详情图1.jpg=img.tmall.test/d1.jpg|详情图2.gif=img.tmall.test/d2.jpeg")>
     <InlineData("http://detail.1688.com/offer/1.html", "主图1.jpg=img.1688.test/m1.jpg",
-                "红色1.jpg=img.1688.test/c1.jpg|蓝色2.jpg=img.1688.test/c2.jpg", "详情图1.jpg=img.1688.test/d1.jpg|详情图2.gif=img.1688.test/d2.gif")>
+                "红色1.jpg=img.1688.test/c1.jpg|蓝色2.jpg=img.1688.test/c2.jpg", "详情图1.jpg=img.1688.test/d1.jpg|详情图2.gif=img.1688.test/d2.gif|详情图3.jpg=img.1688.test/d3.jpg")>
     <InlineData("http://item.jd.com/1.html", "主图1.jpg=img.jd.test/n5/s800x800_jfs/m1.jpg|主图2.jpg=img.jd.test/n5/s800x800_jfs/m2.jpg",
                 "红色.jpg=img.jd.test/s800x800_jfs/c1.jpg|蓝色.gif=img.jd.test/s800x800_jfs/c2.gif", "详情图1.jpg=img.jd.test/d1.jpg|详情图2.gif=img.jd.test/d2.gif")>
     Public Sub Job12abc_DownloadAShopsImages(ByVal page As String, ByVal main As String, ByVal options As String, ByVal details As String)
@@ -239,7 +237,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job12d_OtherPagesDownloadNothing()
-        Assert.Equal("复制错误提示...:检测到你当前访问页错误，无法下载|下载提示:下载成功", Download("http://shop.test/a.html"))
+        Assert.Equal("复制错误提示...:检测到你当前访问页错误，无法下载", Download("http://shop.test/a.html"))
         Assert.Empty(Saved("主图"))
         Assert.Empty(Saved("属性图"))
         Assert.Empty(Saved("详情图"))
@@ -265,8 +263,8 @@ Public Class JobTests
         IO.File.Delete(Harness.Root & "\txtini\kucun.txt")
         Scrape("http://detail.1688.com/offer/1.html", Sub(scraper, wb) scraper.AlibabaKuCun(wb))
         Scrape("https://detail.tmall.com/item.htm", Sub(scraper, wb) scraper.SaveTmallStock(wb))
-        Assert.Equal("红色S,库存:10,价格:9.50,销量:3|蓝色M,库存:5,价格:12.00,销量:7|黑色L,库存:2,价格:2-9件:¥10.5" & vbTab & "10-49件:¥9.8" & vbTab & "≥50件:¥9,销量:1|" &
-                     "红色XL,库存:5,划线价199.00|蓝色L,库存:7,划线价99.00|", Harness.ReadText("\txtini\kucun.txt").Replace(vbCrLf, "|"))
+        Assert.Equal("红色S,库存:10,价格:9.50,销量:3|蓝色M,库存:5,价格:12.00,销量:7|黑色L,库存:2,价格:2-9件:¥10.5" & vbTab & "10-49件:¥9.8" & vbTab & "≥50件:¥9,销量:1|白色XL,库存:6,价格:8.00,销量:4|灰色XXL,库存:1,价格:7.00,销量:|" &
+                     "红色XL,库存:5,划线价199.00|均码,库存:3,划线价59.00|蓝色L,库存:7,划线价99.00|", Harness.ReadText("\txtini\kucun.txt").Replace(vbCrLf, "|"))
     End Sub
 
     <Fact>
@@ -280,6 +278,11 @@ Public Class JobTests
                       "https://img.list.test/p2.jpg" & vbTab & "长裤" & vbTab & "http://detail.1688.com/offer/2.html" & vbTab & vbTab,
                       "https://img.list.test/p3.jpg" & vbTab & "外套" & vbTab & "http://detail.1688.com/offer/3.html" & vbTab & vbTab & "5", ""},
                      Harness.Ui(Function() f.rb.Text).Replace(vbCr, "").Split(CChar(vbLf)))
+        ' A list whose own 下一页 link is already "javascript:;" is collected once.
+        Harness.Ui(Sub() f.rb.Text = "")
+        Harness.Load(f.wb2, "http://shop.test/list2.html")
+        Harness.Press(f.Button30)
+        Assert.Equal("下载提示.....:数据下载完毕,共下载1条记录..", Harness.Message())
     End Sub
 
     <Fact>
