@@ -391,8 +391,8 @@ Public Class ShopPageScraper
                 gg = gg.Substring(0, log1)
                 log1 = gg.IndexOf(" ")
                 If log1 = -1 Then log1 = gg.Length
-                ' Swaps the parts around the first space: for "红色 XL" the part " XL" goes first
-                ' and "红色" is appended. A name without a space stays as it is.
+                ' Swaps the parts around the first space, keeping only the Chinese characters of
+                ' the second: "XL 红色" gives "红色XL". A name without a space stays as it is.
                 gg = textload.RegExpStr(gg.Substring(log1, gg.Length - log1), 1) + gg.Substring(0, log1)
                 log1 = (shuzua(y).IndexOf("skuId:"))
                 id2 = textload.RegExpStr((shuzua(y).Substring(log1 + 6, shuzua(y).Length - log1 - 6)), 8)
