@@ -243,7 +243,7 @@ Public Class Form1
         Try
             ' Each li needs an img and at least three p elements; the first one that lacks them
             ' ends the loop, keeping the rows already appended.
-            For Each it As Gecko.GeckoHtmlElement In CType(wb2.Document, GeckoDomDocument).GetElementById("sku_list").GetElementsByTagName("li")
+            For Each it As Gecko.GeckoHtmlElement In wb2.Document.GetElementById("sku_list").GetElementsByTagName("li")
                 rb.AppendText(it.GetElementsByTagName("img")(0).GetAttribute("src") & "," & it.GetElementsByTagName("p")(0).TextContent & "," & it.GetElementsByTagName("p")(2).TextContent & vbLf)
 
             Next
@@ -263,7 +263,7 @@ Public Class Form1
             imgurl = ""
             clickxiayiye()
             If imgurl = "" Or imgurl = "javascript:;" Then Exit While
-            For Each dr As GeckoHtmlElement In CType(wb2.Document, GeckoDomDocument).GetElementsByTagName("a")
+            For Each dr As GeckoHtmlElement In wb2.Document.GetElementsByTagName("a")
                 If dr.TextContent = "下一页" Then
                     If dr.GetAttribute("href") = "javascript:;" Then
                         loadcanpin()
@@ -285,7 +285,7 @@ Public Class Form1
         xscount = ""
         jg = ""
         Dim zzz As String
-        For Each dr As GeckoHtmlElement In CType(wb2.Document, GeckoDomDocument).GetElementsByTagName("div")
+        For Each dr As GeckoHtmlElement In wb2.Document.GetElementsByTagName("div")
             str = dr.GetAttribute("data-tracelog-exp")
 
             ' Only divs with this data-tracelog-exp value hold listing rows.
@@ -332,7 +332,7 @@ Public Class Form1
         Dim imgtmp As String = ""
         ' If there is no 下一页 link, nothing is clicked, but the wait loop still runs once.
         On Error Resume Next
-        For Each cc As GeckoHtmlElement In CType(wb2.Document, GeckoDomDocument).GetElementsByTagName("a")
+        For Each cc As GeckoHtmlElement In wb2.Document.GetElementsByTagName("a")
             If (cc.TextContent = "下一页") Then
                 imgurl = cc.GetAttribute("href")
 

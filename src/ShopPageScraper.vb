@@ -52,7 +52,7 @@ Public Class ShopPageScraper
         Dim img() As String
         Dim savetu As String = ""
         Dim xianqingzuo As String
-        xianqingzuo = CType(wg.Document, GeckoDomDocument).GetElementById("desc-lazyload-container").GetAttribute("data-tfs-url")
+        xianqingzuo = wg.Document.GetElementById("desc-lazyload-container").GetAttribute("data-tfs-url")
         Dim xqtstr As String = GetWebCode(xianqingzuo)
         ' Removes backslash-escaped quotes from the fetched text.
         xqtstr = xqtstr.Replace("\""", "")
@@ -105,16 +105,16 @@ Public Class ShopPageScraper
         ' restarts at 0 for each row.
         Dim x As Integer = 0
 
-        Dim shohnapin As String = CType(wg.Document, GeckoDomDocument).GetElementById("mod-detail-title").TextContent
+        Dim shohnapin As String = wg.Document.GetElementById("mod-detail-title").TextContent
         shohnapin = textload.RegExpStr(shohnapin, 10)
         shohnapin = textload.zufuchuli(shohnapin, "")
         textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", shohnapin)
-        Dim chanpincansu As Gecko.GeckoHtmlElement = CType(wg.Document, GeckoDomDocument).GetElementById("mod-detail-attributes")
-        For Each itrm As Gecko.GeckoHtmlElement In CType(chanpincansu, GeckoElement).GetElementsByTagName("tr")
-            For Each itrmtd As Gecko.GeckoHtmlElement In CType(itrm, GeckoElement).GetElementsByTagName("td")
-                If CType(itrmtd, GeckoElement).GetAttribute("class") = "de-feature" Then
-                    If CType(itrmtd, GeckoNode).TextContent <> "" Then
-                        textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", textload.RegExpStr(CType(itrmtd, GeckoNode).TextContent, 10) + ":" + textload.RegExpStr(CType(CType(itrm, GeckoElement).GetElementsByTagName("td")(x + 1), GeckoNode).TextContent, 10))
+        Dim chanpincansu As Gecko.GeckoHtmlElement = wg.Document.GetElementById("mod-detail-attributes")
+        For Each itrm As Gecko.GeckoHtmlElement In chanpincansu.GetElementsByTagName("tr")
+            For Each itrmtd As Gecko.GeckoHtmlElement In itrm.GetElementsByTagName("td")
+                If itrmtd.GetAttribute("class") = "de-feature" Then
+                    If itrmtd.TextContent <> "" Then
+                        textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", textload.RegExpStr(itrmtd.TextContent, 10) + ":" + textload.RegExpStr(itrm.GetElementsByTagName("td")(x + 1).TextContent, 10))
                     End If
                 End If
                 x = x + 1
@@ -249,17 +249,17 @@ Public Class ShopPageScraper
         Dim pybt, pdaa, pdba, pdz As Gecko.GeckoHtmlElement
         Dim csshu As String = ""
 
-        pdz = CType(wg.Document, GeckoDomDocument).GetElementById("J_DetailMeta")
-        pdaa = CType(CType(pdz, GeckoElement).GetElementsByTagName("h1")(0), GeckoHtmlElement)
-        pdba = CType(CType(pdz, GeckoElement).GetElementsByTagName("p")(0), GeckoHtmlElement)
+        pdz = wg.Document.GetElementById("J_DetailMeta")
+        pdaa = pdz.GetElementsByTagName("h1")(0)
+        pdba = pdz.GetElementsByTagName("p")(0)
         textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", "标题：" & textload.zufuchuli(textload.RegExpStr(pdaa.InnerHtml, 10), ""))
         textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", "吆喝：" + textload.RegExpStr(pdba.InnerHtml, 10))
         ' ympd is evaluated again in the ElseIf, scanning the links a second time.
         If Me.ympd(wg) = 0 Then
-            pybt = CType(wg.Document, GeckoDomDocument).GetElementById("J_AttrUL")
+            pybt = wg.Document.GetElementById("J_AttrUL")
 
-            For Each shuxin As Gecko.GeckoHtmlElement In CType(pybt, GeckoElement).GetElementsByTagName("li")
-                csshu = textload.RegExpStr(CType(shuxin, GeckoNode).TextContent, 10)
+            For Each shuxin As Gecko.GeckoHtmlElement In pybt.GetElementsByTagName("li")
+                csshu = textload.RegExpStr(shuxin.TextContent, 10)
 
                 If csshu.IndexOf("尺码") <> -1 Then
                     ' ChrW(160) is the non-breaking space between label and values; the remaining
@@ -280,14 +280,14 @@ Public Class ShopPageScraper
 
         ElseIf Me.ympd(wg) = 1 Then
 
-            For Each itrm As Gecko.GeckoHtmlElement In CType(wg.Document, GeckoDomDocument).GetElementsByTagName("ul")
+            For Each itrm As Gecko.GeckoHtmlElement In wg.Document.GetElementsByTagName("ul")
 
-                If CType(itrm, GeckoElement).GetAttribute("data-property") = "尺码" Then
-                    For Each hetaizi As Gecko.GeckoHtmlElement In CType(itrm, GeckoElement).GetElementsByTagName("li")
+                If itrm.GetAttribute("data-property") = "尺码" Then
+                    For Each hetaizi As Gecko.GeckoHtmlElement In itrm.GetElementsByTagName("li")
                         If csshu = "" Then
-                            csshu = textload.RegExpStr(CType(hetaizi, GeckoNode).TextContent, 10).Replace("已选中", "")
+                            csshu = textload.RegExpStr(hetaizi.TextContent, 10).Replace("已选中", "")
                         Else
-                            csshu = csshu + "," + textload.RegExpStr(CType(hetaizi, GeckoNode).TextContent, 10).Replace("已选中", "")
+                            csshu = csshu + "," + textload.RegExpStr(hetaizi.TextContent, 10).Replace("已选中", "")
                         End If
                     Next
                     textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", "尺码：" + csshu)
@@ -295,15 +295,15 @@ Public Class ShopPageScraper
                     Exit For
                 End If
             Next
-            pybt = CType(wg.Document, GeckoDomDocument).GetElementById("J_Attrs")
+            pybt = wg.Document.GetElementById("J_Attrs")
             csshu = ""
             Dim tao As Integer
-            For Each pdaa In CType(pybt, GeckoElement).GetElementsByTagName("tr")
+            For Each pdaa In pybt.GetElementsByTagName("tr")
 
                 ' Only rows with exactly two cells in total are written.
-                tao = CType(pdaa, GeckoElement).GetElementsByTagName("th").Count + CType(pdaa, GeckoElement).GetElementsByTagName("td").Count
+                tao = pdaa.GetElementsByTagName("th").Count + pdaa.GetElementsByTagName("td").Count
                 If tao = 2 Then
-                    csshu = CType(CType(pdaa, GeckoElement).GetElementsByTagName("th")(0), GeckoNode).TextContent + "：" + CType(CType(pdaa, GeckoElement).GetElementsByTagName("td")(0), GeckoNode).TextContent
+                    csshu = pdaa.GetElementsByTagName("th")(0).TextContent + "：" + pdaa.GetElementsByTagName("td")(0).TextContent
 
                     textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", csshu.Replace(ChrW(160), ""))
                     tao = 0
@@ -317,8 +317,8 @@ Public Class ShopPageScraper
     Public Sub TmallZhuTu(ByVal wg As GeckoWebBrowser)
         Dim TpLuJin As String = ""
         Dim shoucang As Integer = 1
-        For Each itrm As Gecko.GeckoHtmlElement In CType(wg.Document, GeckoDomDocument).GetElementsByTagName("img")
-            TpLuJin = textload.RegExpStr(CType(itrm, GeckoElement).GetAttribute("src"), 10)
+        For Each itrm As Gecko.GeckoHtmlElement In wg.Document.GetElementsByTagName("img")
+            TpLuJin = textload.RegExpStr(itrm.GetAttribute("src"), 10)
 
             If TpLuJin.IndexOf("60x60") <> -1 Then
                 ' Only a leading "//" gets the scheme.
@@ -336,8 +336,8 @@ Public Class ShopPageScraper
         Dim shuxinURL1 As String
         Dim shuixing As String = ""
         shuxinURL1 = ""
-        For Each shuxin As Gecko.GeckoHtmlElement In CType(wg.Document, GeckoDomDocument).GetElementsByTagName("a")
-            shuxinURL1 = textload.RegExpStr(CType(shuxin, GeckoElement).GetAttribute("style"), 10)
+        For Each shuxin As Gecko.GeckoHtmlElement In wg.Document.GetElementsByTagName("a")
+            shuxinURL1 = textload.RegExpStr(shuxin.GetAttribute("style"), 10)
 
             If shuxinURL1.IndexOf("40x40") <> -1 Then
                 ' Only links whose parent has an empty or missing style attribute are used.
@@ -366,7 +366,7 @@ Public Class ShopPageScraper
         Dim log2 As Int64
         Dim kc As String = ""
         Dim price1 As String
-        x = CStr(wg.Document.Body.InnerHtml)
+        x = wg.Document.Body.InnerHtml
         log1 = x.IndexOf("skuList")
         If log1 = -1 Then
             Exit Sub
@@ -394,7 +394,7 @@ Public Class ShopPageScraper
                 ' Swaps the parts around the first space, keeping only the Chinese characters of
                 ' the second: "XL 红色" gives "红色XL". A name without a space stays as it is.
                 gg = textload.RegExpStr(gg.Substring(log1, gg.Length - log1), 1) + gg.Substring(0, log1)
-                log1 = (shuzua(y).IndexOf("skuId:"))
+                log1 = shuzua(y).IndexOf("skuId:")
                 id2 = textload.RegExpStr((shuzua(y).Substring(log1 + 6, shuzua(y).Length - log1 - 6)), 8)
 
                 ' The last piece is what follows the final "},", so it is left out.
@@ -517,8 +517,8 @@ Public Class ShopPageScraper
     ''' </summary>
     Private Function ympd(ByVal wg As GeckoWebBrowser) As Integer
         Dim pd As Integer = 0
-        For Each itrm As Gecko.GeckoHtmlElement In CType(wg.Document, GeckoDomDocument).GetElementsByTagName("a")
-            If CType(itrm, GeckoNode).TextContent = "规格参数" Then
+        For Each itrm As Gecko.GeckoHtmlElement In wg.Document.GetElementsByTagName("a")
+            If itrm.TextContent = "规格参数" Then
                 pd = 1
                 Exit For
             End If
@@ -596,7 +596,7 @@ Public Class ShopPageScraper
         Dim flg As Integer = 1
 
         Dim Loggo As Integer
-        Dim xqtstr As String = CType(wg.Document.Head, GeckoHtmlElement).InnerHtml
+        Dim xqtstr As String = wg.Document.Head.InnerHtml
 
         ' The value is taken from the first "desc:" after "qualityLife:", up to the next comma.
         Loggo = xqtstr.IndexOf("qualityLife:")
@@ -617,7 +617,7 @@ Public Class ShopPageScraper
         For Each itrm As String In file
             fileqq = itrm
 
-            fileqq = textload.RegExpStr(fileqq.ToString.Replace("""", ""), 10)
+            fileqq = textload.RegExpStr(fileqq.Replace("""", ""), 10)
             If fileqq.IndexOf("href=") <> -1 Then
                 Continue For
             End If
@@ -656,11 +656,11 @@ Public Class ShopPageScraper
     Public Sub SaveJdMainImages(ByVal wg As GeckoWebBrowser)
         Dim shoucang As Integer = 1
 
-        Dim ojhp As GeckoHtmlElement = CType(CType(wg.Document, GeckoDomDocument).GetElementById("spec-list"), GeckoHtmlElement)
+        Dim ojhp As GeckoHtmlElement = wg.Document.GetElementById("spec-list")
         Dim gsstr As String
         For Each tupbml As Gecko.GeckoHtmlElement In ojhp.GetElementsByTagName("img")
             ' The src has no scheme, so "http:" is prefixed.
-            gsstr = "http:" + CType(tupbml, GeckoElement).GetAttribute("src")
+            gsstr = "http:" + tupbml.GetAttribute("src")
             gsstr = gsstr.Replace("/jfs/", "/s800x800_jfs/")
             Module1.DownloadFile(gsstr, Application.StartupPath + "\image\主图\主图" + CStr(shoucang) + ".jpg")
 
@@ -671,19 +671,19 @@ Public Class ShopPageScraper
 
     Public Sub JDshuxintu(ByVal wg As GeckoWebBrowser)
         Dim gsstr As String
-        Dim ojsx As GeckoHtmlElement = CType(CType(wg.Document, GeckoDomDocument).GetElementById("choose-attr-1"), GeckoHtmlElement)
+        Dim ojsx As GeckoHtmlElement = wg.Document.GetElementById("choose-attr-1")
 
         For Each tupbml As Gecko.GeckoHtmlElement In ojsx.GetElementsByTagName("img")
-            gsstr = "http:" + CType(tupbml, GeckoElement).GetAttribute("src")
+            gsstr = "http:" + tupbml.GetAttribute("src")
 
             gsstr = gsstr.Replace("/s40x40_jfs/", "/s800x800_jfs/")
             Dim pd As Integer = gsstr.IndexOf("jpg")
             If pd <> -1 Then
 
                 ' No counter is added, so two images with the same alt text map to one file name.
-                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(CType(tupbml, GeckoElement).GetAttribute("alt")) + ".jpg")
+                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(tupbml.GetAttribute("alt")) + ".jpg")
             Else
-                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(CType(tupbml, GeckoElement).GetAttribute("alt")) + ".gif")
+                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(tupbml.GetAttribute("alt")) + ".gif")
             End If
         Next
     End Sub
