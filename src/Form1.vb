@@ -3,7 +3,7 @@ Imports Gecko
 Public Class Form1
 
     Private cpcount As Long
-    Private imgurl As String
+    Private nextPageUrl As String
 
     Sub New()
         ' Must run before InitializeComponent, which creates the four GeckoWebBrowser controls.
@@ -260,9 +260,9 @@ Public Class Form1
         While True
             Application.DoEvents()
             loadcanpin()
-            imgurl = ""
+            nextPageUrl = ""
             clickxiayiye()
-            If imgurl = "" Or imgurl = "javascript:;" Then Exit While
+            If nextPageUrl = "" Or nextPageUrl = "javascript:;" Then Exit While
             For Each dr As GeckoHtmlElement In wb2.Document.GetElementsByTagName("a")
                 If dr.TextContent = "下一页" Then
                     If dr.GetAttribute("href") = "javascript:;" Then
@@ -284,7 +284,7 @@ Public Class Form1
         Dim xscount, jg As String
         xscount = ""
         jg = ""
-        Dim zzz As String
+        Dim divText As String
         For Each dr As GeckoHtmlElement In wb2.Document.GetElementsByTagName("div")
             str = dr.GetAttribute("data-tracelog-exp")
 
@@ -298,13 +298,13 @@ Public Class Form1
                         imgsrc = dr1.GetAttribute("src")
                         If imgsrc.StartsWith("//") Then imgsrc = "https:" & imgsrc
                         For Each dr4 As GeckoHtmlElement In Dr3.GetElementsByTagName("div") '输出销量
-                            zzz = RegExpStr(dr4.TextContent, 10)
+                            divText = RegExpStr(dr4.TextContent, 10)
                             ' "成交12笔" leaves "12" as the sales count.
-                            If zzz.IndexOf("成交") <> -1 Then
-                                xscount = zzz.Replace("成交", "")
+                            If divText.IndexOf("成交") <> -1 Then
+                                xscount = divText.Replace("成交", "")
                                 xscount = xscount.Replace("笔", "")
-                            ElseIf zzz.IndexOf("¥") <> -1 Then
-                                jg = zzz
+                            ElseIf divText.IndexOf("¥") <> -1 Then
+                                jg = divText
                             End If
                         Next
 
@@ -329,12 +329,11 @@ Public Class Form1
     Private Sub clickxiayiye()
 
         Dim num As Integer
-        Dim imgtmp As String = ""
         ' If there is no 下一页 link, nothing is clicked, but the wait loop still runs once.
         On Error Resume Next
         For Each cc As GeckoHtmlElement In wb2.Document.GetElementsByTagName("a")
             If (cc.TextContent = "下一页") Then
-                imgurl = cc.GetAttribute("href")
+                nextPageUrl = cc.GetAttribute("href")
 
                 cc.Click()
                 Exit For
