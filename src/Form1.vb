@@ -278,27 +278,27 @@ Public Class Form1
     End Sub
     '1.2.5版本采集产品函数
     Private Sub loadcanpin()
-        Dim dr1 As GeckoHtmlElement
-        Dim dr2, Dr3 As GeckoHtmlElement
+        Dim img As GeckoHtmlElement
+        Dim ul, li As GeckoHtmlElement
         Dim str, imgsrc As String
         Dim xscount, jg As String
         xscount = ""
         jg = ""
         Dim divText As String
-        For Each dr As GeckoHtmlElement In wb2.Document.GetElementsByTagName("div")
-            str = dr.GetAttribute("data-tracelog-exp")
+        For Each offerDiv As GeckoHtmlElement In wb2.Document.GetElementsByTagName("div")
+            str = offerDiv.GetAttribute("data-tracelog-exp")
 
             ' Only divs with this data-tracelog-exp value hold listing rows.
             If str = "wp_widget_offerhand_main_disp" Then
-                For Each dr2 In dr.GetElementsByTagName("ul")
-                    For Each Dr3 In dr2.GetElementsByTagName("li")
+                For Each ul In offerDiv.GetElementsByTagName("ul")
+                    For Each li In ul.GetElementsByTagName("li")
                         xscount = ""
                         jg = ""
-                        dr1 = Dr3.GetElementsByTagName("div")(0).GetElementsByTagName("a")(0).GetElementsByTagName("img")(0)
-                        imgsrc = dr1.GetAttribute("src")
+                        img = li.GetElementsByTagName("div")(0).GetElementsByTagName("a")(0).GetElementsByTagName("img")(0)
+                        imgsrc = img.GetAttribute("src")
                         If imgsrc.StartsWith("//") Then imgsrc = "https:" & imgsrc
-                        For Each dr4 As GeckoHtmlElement In Dr3.GetElementsByTagName("div") '输出销量
-                            divText = RegExpStr(dr4.TextContent, 10)
+                        For Each div As GeckoHtmlElement In li.GetElementsByTagName("div") '输出销量
+                            divText = RegExpStr(div.TextContent, 10)
                             ' "成交12笔" leaves "12" as the sales count.
                             If divText.IndexOf("成交") <> -1 Then
                                 xscount = divText.Replace("成交", "")
@@ -310,7 +310,7 @@ Public Class Form1
 
                         ' Tab-separated row: image, alt title, link, price, sales. Price and sales
                         ' stay empty when no div matches.
-                        str = imgsrc + vbTab + dr1.GetAttribute("alt") + vbTab + Dr3.GetElementsByTagName("div")(0).GetElementsByTagName("a")(0).GetAttribute("href") + vbTab + jg + vbTab + xscount
+                        str = imgsrc + vbTab + img.GetAttribute("alt") + vbTab + li.GetElementsByTagName("div")(0).GetElementsByTagName("a")(0).GetAttribute("href") + vbTab + jg + vbTab + xscount
                         If rb.Text = "" Then
                             rb.Text = str & vbCrLf
                             cpcount = cpcount + 1
