@@ -192,13 +192,13 @@ Public Class ShopPageScraper
         Dim m As Integer
         Dim shuoming() As String
         Dim retail, member, vip As Integer
-        Dim reprice, moneyy, signum As Double
+        Dim memberPrice, vipPrice, retailPrice As Double
         retail = 0
-        signum = 0
+        retailPrice = 0
         member = 0
-        reprice = 0
+        memberPrice = 0
         vip = 0
-        moneyy = 0
+        vipPrice = 0
         kuostr = textload.RegExpStr(wg.Document.Body.TextContent, 10)
         m = kuostr.IndexOf("'unit'")
         ' "'unit'" must occur before the last 100 characters of the text, otherwise Substring
@@ -227,18 +227,18 @@ Public Class ShopPageScraper
             ' Exactly three tiers are read; fewer pieces throw IndexOutOfRangeException here.
             shuoming = Split(duoci(0), ",")
             retail = shuoming(0)
-            signum = shuoming(1)
+            retailPrice = shuoming(1)
             shuoming = Split(duoci(1), ",")
             member = shuoming(0)
-            reprice = shuoming(1)
+            memberPrice = shuoming(1)
             shuoming = Split(duoci(2), ",")
             vip = shuoming(0)
-            moneyy = shuoming(1)
+            vipPrice = shuoming(1)
         End If
         ' Builds three quantity tiers. Example: unit 件, priceRange [[2,10.5],[10,9.8],[50,9]]
         ' gives "2-9件:¥10.5<tab>10-49件:¥9.8<tab>≥50件:¥9". Without "priceRange" every tier stays 0
         ' and the text reads "0--1…:¥0".
-        str = retail & "-" & member - 1 & danwei & ":¥" & signum & vbTab & member & "-" & vip - 1 & danwei & ":¥" & reprice & vbTab & "≥" & vip & danwei & ":¥" & moneyy
+        str = retail & "-" & member - 1 & danwei & ":¥" & retailPrice & vbTab & member & "-" & vip - 1 & danwei & ":¥" & memberPrice & vbTab & "≥" & vip & danwei & ":¥" & vipPrice
         Return str
     End Function
 
