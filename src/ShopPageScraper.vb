@@ -453,11 +453,11 @@ Public Class ShopPageScraper
 
         ' A statement that throws is skipped and the loop continues with the current values.
         On Error Resume Next
-        Dim tujihan As Integer
+        Dim pos As Integer
         Dim a As Integer
         Dim flg As Integer = 1
         Dim xptstr As String
-        Dim hdfs As String
+        Dim extPos As Integer
         For a = 0 To xqt.Length - 1
             If xqt(a) = "" Then
                 Continue For
@@ -465,36 +465,36 @@ Public Class ShopPageScraper
                 xptstr = xqt(a).Replace("""", "")
             End If
             If xptstr.IndexOf("href=") <> -1 Then Continue For
-            tujihan = xptstr.IndexOf("src=")
+            pos = xptstr.IndexOf("src=")
             ' ".jpg>" is tried first so the cut ends at the tag's close; quotes are already
             ' removed.
-            hdfs = xptstr.IndexOf(".jpg>")
-            If hdfs = -1 Then
-                hdfs = xptstr.IndexOf(".gif")
+            extPos = xptstr.IndexOf(".jpg>")
+            If extPos = -1 Then
+                extPos = xptstr.IndexOf(".gif")
             End If
-            If hdfs = -1 Then
-                hdfs = xptstr.IndexOf(".jpg")
+            If extPos = -1 Then
+                extPos = xptstr.IndexOf(".jpg")
             End If
-            If hdfs = -1 Then
-                hdfs = xptstr.IndexOf(".jpeg")
+            If extPos = -1 Then
+                extPos = xptstr.IndexOf(".jpeg")
             End If
-            If hdfs = -1 Then
-                hdfs = xptstr.IndexOf(".bmp")
+            If extPos = -1 Then
+                extPos = xptstr.IndexOf(".bmp")
             End If
-            If hdfs = -1 Then
+            If extPos = -1 Then
                 Continue For
             End If
 
             ' The cut keeps the whole extension. Example: "src=a.jpg>" gives "a.jpg", "src=a.jpeg>"
             ' gives "a.jpeg".
-            xptstr = xptstr.Substring(tujihan + 4, hdfs - tujihan + If(xptstr.IndexOf(".jpeg") = hdfs, 1, 0))
+            xptstr = xptstr.Substring(pos + 4, extPos - pos + If(xptstr.IndexOf(".jpeg") = extPos, 1, 0))
             ' When the cut text does not begin with "http", the text after a further "src=" up to
             ' ">" is used.
             If xptstr.IndexOf("http") <> 0 Then
-                tujihan = xptstr.IndexOf("src=")
-                xptstr = xptstr.Substring(tujihan + 4, xptstr.Length - tujihan - 4)
-                tujihan = xptstr.IndexOf(">")
-                xptstr = xptstr.Substring(0, tujihan)
+                pos = xptstr.IndexOf("src=")
+                xptstr = xptstr.Substring(pos + 4, xptstr.Length - pos - 4)
+                pos = xptstr.IndexOf(">")
+                xptstr = xptstr.Substring(0, pos)
             End If
             ' This one fixed image URL is never downloaded.
             If xptstr = "https://assets.alicdn.com/kissy/1.0.0/build/imglazyload/spaceball.gif" Then
