@@ -595,18 +595,16 @@ Public Class ShopPageScraper
         Dim file() As String
         Dim flg As Integer = 1
 
-        Dim Loggo As Integer
+        Dim pos As Integer
         Dim xqtstr As String = wg.Document.Head.InnerHtml
 
         ' The value is taken from the first "desc:" after "qualityLife:", up to the next comma.
-        Loggo = xqtstr.IndexOf("qualityLife:")
-        Dim jidw1 As Int64 = xqtstr.Length
-        xqtstr = xqtstr.Substring(Loggo, jidw1 - Loggo)
-        Loggo = xqtstr.IndexOf("desc:")
-        jidw1 = xqtstr.Length
-        xqtstr = xqtstr.Substring(Loggo, jidw1 - Loggo)
-        Loggo = xqtstr.IndexOf(",")
-        xqtstr = xqtstr.Substring(0, Loggo)
+        pos = xqtstr.IndexOf("qualityLife:")
+        xqtstr = xqtstr.Substring(pos, xqtstr.Length - pos)
+        pos = xqtstr.IndexOf("desc:")
+        xqtstr = xqtstr.Substring(pos, xqtstr.Length - pos)
+        pos = xqtstr.IndexOf(",")
+        xqtstr = xqtstr.Substring(0, pos)
         xqtstr = xqtstr.Replace("desc:", "")
         xqtstr = xqtstr.Replace("'", "")
         xqtstr = textload.RegExpStr(xqtstr.Replace("//", ""), 10)
@@ -625,20 +623,20 @@ Public Class ShopPageScraper
             If fileqq.IndexOf("imgdata-lazyload=\//") = -1 Then
                 Continue For
             End If
-            Loggo = fileqq.IndexOf(".gif")
-            If Loggo = -1 Then
-                Loggo = fileqq.IndexOf(".jpg")
+            pos = fileqq.IndexOf(".gif")
+            If pos = -1 Then
+                pos = fileqq.IndexOf(".jpg")
             End If
-            If Loggo = -1 Then
+            If pos = -1 Then
                 Continue For
             End If
             ' Keeps the text through the 4-character extension.
-            fileqq = fileqq.Substring(0, Loggo + 4)
+            fileqq = fileqq.Substring(0, pos + 4)
 
             fileqq = fileqq.Replace("imgdata-lazyload=\//", "http://")
 
-            Loggo = fileqq.IndexOf("jpg")
-            If Loggo <> -1 Then
+            pos = fileqq.IndexOf("jpg")
+            If pos <> -1 Then
 
 
                 Module1.DownloadFile(fileqq, Application.StartupPath + "\image\详情图\详情图" + CStr(flg) + ".jpg")
