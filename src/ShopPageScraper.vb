@@ -283,11 +283,11 @@ Public Class ShopPageScraper
             For Each itrm As Gecko.GeckoHtmlElement In wg.Document.GetElementsByTagName("ul")
 
                 If itrm.GetAttribute("data-property") = "尺码" Then
-                    For Each hetaizi As Gecko.GeckoHtmlElement In itrm.GetElementsByTagName("li")
+                    For Each sizeItem As Gecko.GeckoHtmlElement In itrm.GetElementsByTagName("li")
                         If csshu = "" Then
-                            csshu = textload.RegExpStr(hetaizi.TextContent, 10).Replace("已选中", "")
+                            csshu = textload.RegExpStr(sizeItem.TextContent, 10).Replace("已选中", "")
                         Else
-                            csshu = csshu + "," + textload.RegExpStr(hetaizi.TextContent, 10).Replace("已选中", "")
+                            csshu = csshu + "," + textload.RegExpStr(sizeItem.TextContent, 10).Replace("已选中", "")
                         End If
                     Next
                     textload.ZhuiJiaSingle(Application.StartupPath + "\txtini\canshu.txt", "尺码：" + csshu)
@@ -654,13 +654,13 @@ Public Class ShopPageScraper
     Public Sub SaveJdMainImages(ByVal wg As GeckoWebBrowser)
         Dim shoucang As Integer = 1
 
-        Dim ojhp As GeckoHtmlElement = wg.Document.GetElementById("spec-list")
-        Dim gsstr As String
-        For Each tupbml As Gecko.GeckoHtmlElement In ojhp.GetElementsByTagName("img")
+        Dim specList As GeckoHtmlElement = wg.Document.GetElementById("spec-list")
+        Dim imgUrl As String
+        For Each thumb As Gecko.GeckoHtmlElement In specList.GetElementsByTagName("img")
             ' The src has no scheme, so "http:" is prefixed.
-            gsstr = "http:" + tupbml.GetAttribute("src")
-            gsstr = gsstr.Replace("/jfs/", "/s800x800_jfs/")
-            Module1.DownloadFile(gsstr, Application.StartupPath + "\image\主图\主图" + CStr(shoucang) + ".jpg")
+            imgUrl = "http:" + thumb.GetAttribute("src")
+            imgUrl = imgUrl.Replace("/jfs/", "/s800x800_jfs/")
+            Module1.DownloadFile(imgUrl, Application.StartupPath + "\image\主图\主图" + CStr(shoucang) + ".jpg")
 
             shoucang = shoucang + 1
         Next
@@ -668,20 +668,20 @@ Public Class ShopPageScraper
 
 
     Public Sub JDshuxintu(ByVal wg As GeckoWebBrowser)
-        Dim gsstr As String
-        Dim ojsx As GeckoHtmlElement = wg.Document.GetElementById("choose-attr-1")
+        Dim imgUrl As String
+        Dim attrList As GeckoHtmlElement = wg.Document.GetElementById("choose-attr-1")
 
-        For Each tupbml As Gecko.GeckoHtmlElement In ojsx.GetElementsByTagName("img")
-            gsstr = "http:" + tupbml.GetAttribute("src")
+        For Each thumb As Gecko.GeckoHtmlElement In attrList.GetElementsByTagName("img")
+            imgUrl = "http:" + thumb.GetAttribute("src")
 
-            gsstr = gsstr.Replace("/s40x40_jfs/", "/s800x800_jfs/")
-            Dim pd As Integer = gsstr.IndexOf("jpg")
+            imgUrl = imgUrl.Replace("/s40x40_jfs/", "/s800x800_jfs/")
+            Dim pd As Integer = imgUrl.IndexOf("jpg")
             If pd <> -1 Then
 
                 ' No counter is added, so two images with the same alt text map to one file name.
-                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(tupbml.GetAttribute("alt")) + ".jpg")
+                Module1.DownloadFile(imgUrl, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(thumb.GetAttribute("alt")) + ".jpg")
             Else
-                Module1.DownloadFile(gsstr, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(tupbml.GetAttribute("alt")) + ".gif")
+                Module1.DownloadFile(imgUrl, Application.StartupPath + "\image\属性图\" + Module1.SanitizeFileName(thumb.GetAttribute("alt")) + ".gif")
             End If
         Next
     End Sub
